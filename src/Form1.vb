@@ -55,7 +55,7 @@ Partial Public Class Form1
     Friend WithEvents Button4 As System.Windows.Forms.Button
     Friend WithEvents Timer2 As System.Windows.Forms.Timer
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs)
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim loadingscreen As New LoadingForm
         ' ShowDialog blocks, so the rest of loading waits until the loading screen is closed.
         loadingscreen.ShowDialog()
