@@ -60,7 +60,6 @@ Partial Public Class Form1
         ' ShowDialog blocks, so the rest of loading waits until the loading screen is closed.
         loadingscreen.ShowDialog()
         If My.Computer.FileSystem.DirectoryExists("C:\Program Files (x86)\SMBX\graphics\npc") Then
-            Dim directory As System.IO.DirectoryInfo = My.Computer.FileSystem.GetDirectoryInfo("C:\Program Files (x86)\SMBX\graphics\npc")
             ' A saved folder is kept even when the default folder exists; the default is only
             ' filled in when none is stored (an empty string also counts as Nothing here).
             If My.Settings.NPCDIR = Nothing Then My.Settings.NPCDIR = "C:\Program Files (x86)\SMBX\graphics\npc"
