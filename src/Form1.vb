@@ -73,7 +73,7 @@ Partial Public Class Form1
             Dim rnd As New Random
             ' The upper bound of Next is exclusive, so the result is 1 or 2 and each sound has an
             ' even chance.
-            Dim result As String = rnd.Next(1, 3)
+            Dim result As Integer = rnd.Next(1, 3)
             If result = 1 Then
                 ' Background playback returns at once, so loading goes on while the sound plays.
                 My.Computer.Audio.Play(My.Resources.rocknroll, AudioPlayMode.Background)
