@@ -79,9 +79,7 @@ Partial Public Class Form1
                 My.Computer.Audio.Play(My.Resources.rocknroll, AudioPlayMode.Background)
             ElseIf result = 2 Then
                 My.Computer.Audio.Play(My.Resources.letsgo, AudioPlayMode.Background)
-            Else
             End If
-        Else
         End If
 
         Try
